@@ -1,0 +1,42 @@
+Imports mkccontrols.windows.forms.control
+
+Public Class Form1
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+    End Sub
+
+#Region " Run "
+
+    ' The main entry point for the application.
+    <STAThread()> Shared Sub Main()
+        Application.Run(New Form1)
+    End Sub
+
+#End Region
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        With Me.Mkc_ExpandingPanel1
+            .RoundCorners = True
+            .BorderColor = Color.FromArgb(11, 67, 123)
+            ' Reads BorderColor back, so this must follow the BorderColor assignment.
+            .TextBackgroundColor = .BorderColor
+            .TextColor = Color.White
+            .TextColorHot = Color.White
+            ' Relative paths resolve against the working directory, not the program folder; a
+            ' missing file throws FileNotFoundException during Load.
+            .ContractedImage = Image.FromFile("down.bmp")
+            .ContractedImageHot = Image.FromFile("down.bmp")
+            .ExpandedImage = Image.FromFile("up.bmp")
+            .ExpandedImageHot = Image.FromFile("up.bmp")
+            .MakeImagesTransparent()
+        End With
+    End Sub
+
+
+End Class
