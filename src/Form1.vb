@@ -28,12 +28,11 @@ Public Class Form1
             .TextBackgroundColor = .BorderColor
             .TextColor = Color.White
             .TextColorHot = Color.White
-            ' Relative paths resolve against the working directory, not the program folder; a
-            ' missing file throws FileNotFoundException during Load.
-            .ContractedImage = Image.FromFile("down.bmp")
-            .ContractedImageHot = Image.FromFile("down.bmp")
-            .ExpandedImage = Image.FromFile("up.bmp")
-            .ExpandedImageHot = Image.FromFile("up.bmp")
+            Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+            .ContractedImage = Image.FromFile(IO.Path.Combine(folder, "down.bmp"))
+            .ContractedImageHot = Image.FromFile(IO.Path.Combine(folder, "down.bmp"))
+            .ExpandedImage = Image.FromFile(IO.Path.Combine(folder, "up.bmp"))
+            .ExpandedImageHot = Image.FromFile(IO.Path.Combine(folder, "up.bmp"))
             .MakeImagesTransparent()
         End With
     End Sub

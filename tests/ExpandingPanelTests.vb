@@ -6,6 +6,8 @@ Public Class ExpandingPanelTests
     Private ReadOnly p1, p2 As mkc_ExpandingPanel
 
     Public Sub New()
+        ' Started from another folder.
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         form.Show()
         p1 = form.Controls("Mkc_ExpandingPanel1")
         p2 = form.Controls("Mkc_ExpandingPanel2")
